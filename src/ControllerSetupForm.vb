@@ -3,6 +3,35 @@ Imports System.IO
 
 Partial Public Class ControllerSetupForm
 
+    Private _db As DataContext = DataContextFactory.GetDataContext()
+    Private _settings As New Settings()
+
+    Private Sub ControllerSetupForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        RefreshGrid()
+    End Sub
+
+    ''' <summary>
+    ''' Binds the grid to the stored controllers; the rows the user adds are new Controllers with Id 0.
+    ''' </summary>
+    Private Sub RefreshGrid()
+        ControllerSetupBindingSource.DataSource = New SortableBindingList(Of Controller)(_db.Controllers.ToList())
+    End Sub
+
+    Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
+        Try
+            For Each controller As Controller In ControllerSetupBindingSource.List
+                If controller.Id = 0 Then _db.Controllers.Add(controller)
+            Next
+            _db.SaveChanges()
+        Catch ex As Entity.Validation.DbEntityValidationException
+            MessageBox.Show(String.Join(vbCrLf, ex.EntityValidationErrors.SelectMany(Function(v) v.ValidationErrors).Select(Function(v) v.ErrorMessage)))
+        End Try
+    End Sub
+
+    Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
+        Close()
+    End Sub
+
     Private Async Sub btnExport_Click(sender As Object, e As EventArgs) Handles btnExport.Click
         Try
             Dim fileName = $"QtCC-EXPORT-{DateTime.Now:yy-MM-dd_hh-mm}.qtd"

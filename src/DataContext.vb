@@ -4,6 +4,13 @@ Public Class DataContext
     Inherits DbContext
 
     Private _isDisposed As Boolean = False
+    Public Sub New()
+        ' A new database file has no tables yet: Schema.sql creates them and the default settings.
+        If Database.SqlQuery(Of Integer)("SELECT COUNT(*) FROM sqlite_master").Single() = 0 Then
+            Database.ExecuteSqlCommand(IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Schema.sql")))
+        End If
+    End Sub
+
     Public ReadOnly Property IsDisposed As Boolean
         Get
             Return _isDisposed
