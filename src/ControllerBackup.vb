@@ -82,14 +82,11 @@ Class ControllerBackup
         Dim count As Integer = Utils.ControllerTypeToCount(controller.Type)
 
         Dim firmware As String
-        Dim defaultScheduleDate As String
 
-        defaultScheduleDate = "2020-01-00"
         firmware = "6.0.0"
 
         For zone = 0 To count - 1
             Dim zoneData As String = settings.Zones(zone).ZoneData
-            Dim items() As String = zoneData.Split("|")
 
             If zone = 0 Then
                 Dim gresult As OperationResult = devController.GetZoneSettings(zone)
@@ -103,91 +100,8 @@ Class ControllerBackup
                 End If
             End If
 
-            ' Fields are pipe-separated. Their positions depend on the backup firmware, as chosen
-            ' below.
-            Dim rResult As OperationResult = devController.SetZoneName(zone, items(0))
-            ok = rResult.Success
+            ok = RestoreZone(devController, zone, zoneData, settings.Zones(zone).EqualizerData, firmware).Success
             If Not ok Then Exit For
-
-            If devController.Version > "6.6.1" Then
-                If firmware > "6.6.1" Then
-                    rResult = devController.SetZoneVolumes(
-                        zone, CInt(items(1)), CInt(items(2)), CInt(items(29)), CInt(items(30)), CInt(items(31)), CInt(items(32)))
-                Else
-                    ' This branch reads no fields 29 to 32; items 4 and 5 each fill two volume
-                    ' slots.
-                    rResult = devController.SetZoneVolumes(
-                        zone, CInt(items(1)), CInt(items(2)), CInt(items(4)), CInt(items(4)), CInt(items(5)), CInt(items(5)))
-                End If
-            Else
-                rResult = devController.SetZoneVolumes(zone, CInt(items(1)), CInt(items(2)), CInt(items(4)), CInt(items(5)), CStr(items(6)))
-            End If
-            ok = rResult.Success
-            If Not ok Then Exit For
-
-            ' When this call is skipped, rResult still holds the volume result already checked, so
-            ' the test below passes.
-            If firmware > "6.5.1" Then
-                rResult = devController.SetZoneEmitterSpectrum(zone, CInt(items(14)), CInt(items(15)))
-            End If
-            ok = rResult.Success
-            If Not ok Then Exit For
-
-            Dim percent, min, max As Integer
-            ' For backups from 6.0.0 and earlier, percent is fixed at 1 and min and max sit one
-            ' position earlier.
-            If firmware > "6.0.0" Then
-                percent = CInt(items(10))
-                min = CInt(items(11))
-                max = CInt(items(12))
-            Else
-                percent = 1
-                min = CInt(items(10))
-                max = CInt(items(11))
-            End If
-
-            rResult = devController.SetZoneSchedule(zone, 0, CInt(items(7)), CInt(items(8)), CInt(items(9)), percent, min, max)
-            ok = rResult.Success
-            If Not ok Then Exit For
-
-            If items.Length > 17 And
-                devController.Version > "6.6.1" Then
-                ' If the first call throws, for example because item 39 is missing or not numeric,
-                ' the offset is derived instead: 0 when item 20 equals defaultScheduleDate,
-                ' otherwise 1. The retry is not caught.
-                Try
-                    rResult = devController.SetZoneAutoRampSettings(
-                        zone, devController.Version, CInt(items(16)), CInt(items(39)), CInt(items(17)), CInt(items(18)), CInt(items(19)),
-                        CStr(items(20)), CStr(items(21)), CStr(items(22)), CStr(items(23)), CStr(items(24)), CStr(items(25)),
-                        CInt(items(26)), CInt(items(27)), CInt(items(28)))
-                Catch ex As Exception
-                    Dim aDefaultOffset As Integer = If(items(20) = defaultScheduleDate, 0, 1)
-                    rResult = devController.SetZoneAutoRampSettings(
-                        zone, devController.Version, CInt(items(16)), aDefaultOffset, CInt(items(17)), CInt(items(18)), CInt(items(19)),
-                        CStr(items(20)), CStr(items(21)), CStr(items(22)), CStr(items(23)), CStr(items(24)), CStr(items(25)),
-                        CInt(items(26)), CInt(items(27)), CInt(items(28)))
-                End Try
-                ok = rResult.Success
-                If Not ok Then Exit For
-
-                rResult = devController.SetZoneSchedule(zone, 1, CInt(items(33)), CInt(items(34)), CInt(items(37)), percent, min, max)
-                ok = rResult.Success
-                If Not ok Then Exit For
-
-                rResult = devController.SetZoneSchedule(zone, 2, CInt(items(35)), CInt(items(36)), CInt(items(38)), percent, min, max)
-                ok = rResult.Success
-                If Not ok Then Exit For
-            End If
-
-            ' Runs after the block above, so for a pre-6.6.1 backup it overrides schedules 1 and 2
-            ' with schedule 0's values. Failures here do not stop the restore.
-            If firmware < "6.6.1" And devController.Version >= "6.6.1" Then
-                rResult = devController.SetZoneSchedule(zone, 1, CInt(items(7)), CInt(items(8)), CInt(items(9)), percent, min, max)
-                rResult = devController.SetZoneSchedule(zone, 2, CInt(items(7)), CInt(items(8)), CInt(items(9)), percent, min, max)
-            End If
-
-            rResult = devController.SetZoneEqualizerSettings(zone, settings.Zones(zone).EqualizerData, devController.Version)
-            ok = rResult.Success
         Next
         ' Zones already written stay changed when a later zone or an admin command fails.
         If Not ok Then
@@ -219,5 +133,95 @@ Class ControllerBackup
         result.Success = True
 
         Return result
+    End Function
+
+    ''' <summary>
+    ''' Writes one zone's backed-up fields and equalizer to the device. devController.Version must be
+    ''' the device's firmware (GetZoneSettings sets it) and firmware the one that produced zoneData.
+    ''' Stops at the first failed command and returns its result.
+    ''' </summary>
+    Friend Shared Function RestoreZone(devController As DeviceController, zone As Integer, zoneData As String, equalizer As ZoneEqualizer, firmware As String) As OperationResult
+        Dim items() As String = zoneData.Split("|")
+        Dim defaultScheduleDate As String
+
+        defaultScheduleDate = "2020-01-00"
+
+        ' Fields are pipe-separated. Their positions depend on the backup firmware, as chosen
+        ' below.
+        Dim rResult As OperationResult = devController.SetZoneName(zone, items(0))
+        If Not rResult.Success Then Return rResult
+
+        If devController.Version > "6.6.1" Then
+            If firmware > "6.6.1" Then
+                rResult = devController.SetZoneVolumes(
+                    zone, CInt(items(1)), CInt(items(2)), CInt(items(29)), CInt(items(30)), CInt(items(31)), CInt(items(32)))
+            Else
+                ' This branch reads no fields 29 to 32; items 4 and 5 each fill two volume
+                ' slots.
+                rResult = devController.SetZoneVolumes(
+                    zone, CInt(items(1)), CInt(items(2)), CInt(items(4)), CInt(items(4)), CInt(items(5)), CInt(items(5)))
+            End If
+        Else
+            rResult = devController.SetZoneVolumes(zone, CInt(items(1)), CInt(items(2)), CInt(items(4)), CInt(items(5)), CStr(items(6)))
+        End If
+        If Not rResult.Success Then Return rResult
+
+        ' When this call is skipped, rResult still holds the volume result already checked, so
+        ' the test below passes.
+        If firmware > "6.5.1" Then
+            rResult = devController.SetZoneEmitterSpectrum(zone, CInt(items(14)), CInt(items(15)))
+        End If
+        If Not rResult.Success Then Return rResult
+
+        Dim percent, min, max As Integer
+        ' For backups from 6.0.0 and earlier, percent is fixed at 1 and min and max sit one
+        ' position earlier.
+        If firmware > "6.0.0" Then
+            percent = CInt(items(10))
+            min = CInt(items(11))
+            max = CInt(items(12))
+        Else
+            percent = 1
+            min = CInt(items(10))
+            max = CInt(items(11))
+        End If
+
+        rResult = devController.SetZoneSchedule(zone, 0, CInt(items(7)), CInt(items(8)), CInt(items(9)), percent, min, max)
+        If Not rResult.Success Then Return rResult
+
+        If items.Length > 17 And
+            devController.Version > "6.6.1" Then
+            ' If the first call throws, for example because item 39 is missing or not numeric,
+            ' the offset is derived instead: 0 when item 20 equals defaultScheduleDate,
+            ' otherwise 1. The retry is not caught.
+            Try
+                rResult = devController.SetZoneAutoRampSettings(
+                    zone, devController.Version, CInt(items(16)), CInt(items(39)), CInt(items(17)), CInt(items(18)), CInt(items(19)),
+                    CStr(items(20)), CStr(items(21)), CStr(items(22)), CStr(items(23)), CStr(items(24)), CStr(items(25)),
+                    CInt(items(26)), CInt(items(27)), CInt(items(28)))
+            Catch ex As Exception
+                Dim aDefaultOffset As Integer = If(items(20) = defaultScheduleDate, 0, 1)
+                rResult = devController.SetZoneAutoRampSettings(
+                    zone, devController.Version, CInt(items(16)), aDefaultOffset, CInt(items(17)), CInt(items(18)), CInt(items(19)),
+                    CStr(items(20)), CStr(items(21)), CStr(items(22)), CStr(items(23)), CStr(items(24)), CStr(items(25)),
+                    CInt(items(26)), CInt(items(27)), CInt(items(28)))
+            End Try
+            If Not rResult.Success Then Return rResult
+
+            rResult = devController.SetZoneSchedule(zone, 1, CInt(items(33)), CInt(items(34)), CInt(items(37)), percent, min, max)
+            If Not rResult.Success Then Return rResult
+
+            rResult = devController.SetZoneSchedule(zone, 2, CInt(items(35)), CInt(items(36)), CInt(items(38)), percent, min, max)
+            If Not rResult.Success Then Return rResult
+        End If
+
+        ' Runs after the block above, so for a pre-6.6.1 backup it overrides schedules 1 and 2
+        ' with schedule 0's values. Failures here do not stop the restore.
+        If firmware < "6.6.1" And devController.Version >= "6.6.1" Then
+            rResult = devController.SetZoneSchedule(zone, 1, CInt(items(7)), CInt(items(8)), CInt(items(9)), percent, min, max)
+            rResult = devController.SetZoneSchedule(zone, 2, CInt(items(7)), CInt(items(8)), CInt(items(9)), percent, min, max)
+        End If
+
+        Return devController.SetZoneEqualizerSettings(zone, equalizer, devController.Version)
     End Function
 End Class

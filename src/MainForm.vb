@@ -148,4 +148,349 @@ Partial Public Class MainForm
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Day start, night start and ramp interval fields of schedule 0 (masking), 1 (input A) and
+    ''' 2 (input B).
+    ''' </summary>
+    Private Shared ReadOnly ScheduleFields()() As Integer = {({7, 8, 9}), ({33, 34, 37}), ({35, 36, 38})}
+
+    Private Sub MainForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        _db = DataContextFactory.GetDataContext()
+        _settings = New Settings()
+        _imagePath = IO.Path.Combine(Application.StartupPath, _settings(SettingsKeys.ImagesPath))
+        LoadTree()
+    End Sub
+
+    ''' <summary>
+    ''' Builds rootNode > City > Building > Floor > Section, the controller, with its zones below.
+    ''' The filter keeps the controllers whose levels, IP address or notes hold its text.
+    ''' </summary>
+    Private Sub LoadTree() Handles txtFilterTree.TextChanged, RefreshControllerListToolStripMenuItem.Click, ToolStripMenuItem1.Click
+        Dim levelNames() As String = {_settings(SettingsKeys.Level1Name), _settings(SettingsKeys.Level2Name), _settings(SettingsKeys.Level3Name), _settings(SettingsKeys.Level4Name)}
+        _controllers = From c In _db.Controllers Order By c.City, c.Building, c.Floor, c.Section
+        TreeViewControlers.BeginUpdate()
+        TreeViewControlers.Nodes.Clear()
+        rootNode = TreeViewControlers.Nodes.Add("Controllers")
+        For Each controller As Controller In _controllers
+            Dim levels() As String = {controller.City, controller.Building, controller.Floor, controller.Section}
+            Dim searchText As String = String.Join("|", levels) & "|" & controller.IPAddress & "|" & controller.Notes
+            If searchText.IndexOf(txtFilterTree.Text, StringComparison.OrdinalIgnoreCase) < 0 Then Continue For
+            Dim node As TreeNode = rootNode
+            For level As Integer = 0 To 3
+                node = If(node.Nodes(levels(level)), node.Nodes.Add(levels(level), levels(level)))
+                node.ToolTipText = levelNames(level)
+            Next
+            node.Tag = controller
+            For zone As Integer = 1 To Utils.ControllerTypeToCount(controller.Type)
+                node.Nodes.Add("Zone " & zone).Tag = zone - 1
+            Next
+        Next
+        rootNode.Expand()
+        If txtFilterTree.Text <> "" Then TreeViewControlers.ExpandAll()
+        TreeViewControlers.EndUpdate()
+    End Sub
+
+    Private Sub TreeViewControlers_NodeMouseClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeViewControlers.NodeMouseClick
+        ' The context menu acts on the node it was opened on.
+        If e.Button = MouseButtons.Right Then TreeViewControlers.SelectedNode = e.Node
+    End Sub
+
+    Private Sub TreeViewControlers_AfterSelect(sender As Object, e As TreeViewEventArgs) Handles TreeViewControlers.AfterSelect
+        Dim isZone As Boolean = TypeOf e.Node.Tag Is Integer
+        _currentController = TryCast(If(isZone, e.Node.Parent, e.Node).Tag, Controller)
+        TextBoxType.Text = _currentController?.Type
+        TextBoxMAC.Text = _currentController?.MACAddress
+        TextBoxIP.Text = _currentController?.IPAddress
+        TextBoxNotes.Text = _currentController?.Notes
+        LabelBreadCrumb.Text = e.Node.FullPath
+        mnuBackupCtrl.Enabled = _currentController IsNot Nothing
+        mnuRestoreCtrl.Enabled = _currentController IsNot Nothing
+        _zoneDataReturnString = Nothing
+        If isZone Then
+            _zoneFullName = e.Node.FullPath
+            ReadZone(e.Node.Tag)
+        End If
+        PanelSettings.Enabled = _zoneDataReturnString IsNot Nothing
+    End Sub
+
+    Private Shared Function NewDevice(controller As Controller) As DeviceController
+        Return New DeviceController With {.Username = controller.UserName, .Password = controller.UserPassword, .IPAddress = controller.IPAddress}
+    End Function
+
+    ''' <summary>
+    ''' Shows the zone's picture and its controller's web page, and reads the zone into the panel.
+    ''' </summary>
+    Private Sub ReadZone(zone As Integer)
+        _zoneNumber = zone
+        _isMute = False
+        btnMute.Text = "Mute"
+        Dim imageFile As String = CallByName(_currentController, "ImageZone" & (zone + 1), CallType.Get)
+        TextBoxImage.Text = imageFile
+        imageFile = IO.Path.Combine(_imagePath, If(imageFile, ""))
+        PictureBoxImage.Image = If(IO.File.Exists(imageFile), Image.FromFile(imageFile), Nothing)
+        WebBrowserControler.Navigate($"http://{_currentController.IPAddress}/")
+
+        _deviceController = NewDevice(_currentController)
+        Dim result As OperationResult = _deviceController.GetZoneSettings(zone)
+        If Not result.Success Then
+            ToolStripMessage.Text = $"Controller {_currentController.IPAddress} does not answer: {result.ErrorMsg}"
+            Return
+        End If
+        _zoneDataReturnString = result.Data
+        Dim items() As String = result.Data.Split("|"c)
+        ' Firmware up to 6.6.1 has one level per input (items 4 and 5), later firmware a day and a
+        ' night level (items 29 to 32).
+        Dim newFirmware As Boolean = _deviceController.Version > "6.6.1"
+        txtZoneName.Text = items(0)
+        lblVersion.Text = _deviceController.Version
+        _emitterType = CInt(items(14))
+        _spectrumType = CInt(items(15))
+        TrackBarDay.Value = CInt(items(1))
+        TrackBarNight.Value = CInt(items(2))
+        If newFirmware Then
+            TrackBarInputAMax.Value = CInt(items(29))
+            TrackBarInputAMin.Value = CInt(items(30))
+            TrackBarInputBMax.Value = CInt(items(31))
+            TrackBarInputBMin.Value = CInt(items(32))
+        Else
+            TrackBarInputA.Value = CInt(items(4))
+            TrackBarInputB.Value = CInt(items(5))
+        End If
+        For Each bar As TrackBar In {TrackBarInputA, TrackBarInputB}
+            bar.Enabled = Not newFirmware
+        Next
+        For Each bar As TrackBar In {TrackBarInputAMax, TrackBarInputAMin, TrackBarInputBMax, TrackBarInputBMin}
+            bar.Enabled = newFirmware
+        Next
+        ComboBoxAutoRamp.SelectedIndex = CInt(items(If(newFirmware, 16, 6)))
+        ComboBoxFriday.SelectedIndex = CInt(items(10))
+        ComboBoxSaturday.SelectedIndex = CInt(items(11))
+        ComboBoxSunday.SelectedIndex = CInt(items(12))
+        cbScheduleType.Enabled = newFirmware
+        cbScheduleType.SelectedIndex = 0
+        cbScheduleType_SelectedIndexChanged(cbScheduleType, EventArgs.Empty)
+        ToolStripMessage.Text = "Read " & _zoneFullName
+    End Sub
+
+    Private Sub cbScheduleType_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbScheduleType.SelectedIndexChanged
+        _selectSched = cbScheduleType.SelectedIndex
+        Dim items() As String = _zoneDataReturnString.Split("|"c)
+        Dim fields() As Integer = ScheduleFields(_selectSched)
+        spinDayHours.Value = CInt(items(fields(0))) \ 60
+        spinDayMinutes.Value = CInt(items(fields(0))) Mod 60
+        spinNightHours.Value = CInt(items(fields(1))) \ 60
+        spinNightMinutes.Value = CInt(items(fields(1))) Mod 60
+        cbRampInterval.Text = items(fields(2))
+    End Sub
+
+    Private Sub TrackBar_ValueChanged(sender As Object, e As EventArgs) Handles TrackBarDay.ValueChanged, TrackBarNight.ValueChanged, TrackBarInputA.ValueChanged,
+            TrackBarInputB.ValueChanged, TrackBarInputAMax.ValueChanged, TrackBarInputAMin.ValueChanged, TrackBarInputBMax.ValueChanged, TrackBarInputBMin.ValueChanged
+        lblVolDay.Text = TrackBarDay.Value
+        lblVolNight.Text = TrackBarNight.Value
+        LabelInputAVal.Text = TrackBarInputA.Value
+        LabelInputBVal.Text = TrackBarInputB.Value
+        LabelInputAMaxVal.Text = TrackBarInputAMax.Value
+        LabelInputAMinVal.Text = TrackBarInputAMin.Value
+        LabelInputBMaxVal.Text = TrackBarInputBMax.Value
+        LabelInputBMinVal.Text = TrackBarInputBMin.Value
+    End Sub
+
+    ''' <summary>
+    ''' Sends the panel's volumes to the zone, or 0 for each when mute is set.
+    ''' </summary>
+    Private Function SendVolumes(mute As Boolean) As OperationResult
+        Dim level As Func(Of TrackBar, Integer) = Function(bar) If(mute, 0, bar.Value)
+        If _deviceController.Version > "6.6.1" Then
+            Return _deviceController.SetZoneVolumes(_zoneNumber, level(TrackBarDay), level(TrackBarNight),
+                                                    level(TrackBarInputAMax), level(TrackBarInputAMin), level(TrackBarInputBMax), level(TrackBarInputBMin))
+        End If
+        Return _deviceController.SetZoneVolumes(_zoneNumber, level(TrackBarDay), level(TrackBarNight), level(TrackBarInputA), level(TrackBarInputB),
+                                                CStr(ComboBoxAutoRamp.SelectedIndex))
+    End Function
+
+    Private Sub BtnSaveToControler_Click(sender As Object, e As EventArgs) Handles BtnSaveToControler.Click
+        Dim items() As String = _zoneDataReturnString.Split("|"c)
+        Dim result As OperationResult = _deviceController.SetZoneName(_zoneNumber, txtZoneName.Text)
+        If result.Success Then result = SendVolumes(False)
+        If result.Success Then
+            result = _deviceController.SetZoneSchedule(_zoneNumber, _selectSched, Utils.TimeToMinutes(spinDayHours.Value, spinDayMinutes.Value),
+                                                       Utils.TimeToMinutes(spinNightHours.Value, spinNightMinutes.Value), CInt(cbRampInterval.Text),
+                                                       ComboBoxFriday.SelectedIndex, ComboBoxSaturday.SelectedIndex, ComboBoxSunday.SelectedIndex)
+        End If
+        ' Above 6.6.1 auto ramping is item 16 of the auto ramp settings, which keep their other values.
+        If result.Success AndAlso _deviceController.Version > "6.6.1" Then
+            result = _deviceController.SetZoneAutoRampSettings(
+                _zoneNumber, _deviceController.Version, ComboBoxAutoRamp.SelectedIndex, CInt(items(39)), CInt(items(17)), CInt(items(18)), CInt(items(19)),
+                items(20), items(21), items(22), items(23), items(24), items(25), CInt(items(26)), CInt(items(27)), CInt(items(28)))
+        End If
+        _isMute = False
+        btnMute.Text = "Mute"
+        ToolStripMessage.Text = If(result.Success, "Saved " & _zoneFullName, "Cannot save zone: " & result.ErrorMsg)
+    End Sub
+
+    Private Sub btnMute_Click(sender As Object, e As EventArgs) Handles btnMute.Click
+        _isMute = Not _isMute
+        Dim result As OperationResult = SendVolumes(_isMute)
+        btnMute.Text = If(_isMute, "Unmute", "Mute")
+        ToolStripMessage.Text = If(result.Success, If(_isMute, "Muted ", "Unmuted ") & _zoneFullName, "Cannot set volumes: " & result.ErrorMsg)
+    End Sub
+
+    Private Sub ButtonLargeImage_Click(sender As Object, e As EventArgs) Handles ButtonLargeImage.Click
+        _PicWin = New ZonePictureForm(PictureBoxImage.Image, _zoneFullName)
+        _PicWin.Show(Me)
+    End Sub
+
+    Private Sub SetUpToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SetUpToolStripMenuItem.Click, ControllersManagementToolStripMenuItem.Click
+        Using setup As New ControllerSetupForm
+            setup.ShowDialog(Me)
+        End Using
+        LoadTree()
+    End Sub
+
+    Private Sub OpenAllToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenAllToolStripMenuItem.Click
+        TreeViewControlers.SelectedNode?.ExpandAll()
+    End Sub
+
+    Private Sub CloseAllToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CloseAllToolStripMenuItem.Click
+        TreeViewControlers.SelectedNode?.Collapse(False)
+    End Sub
+
+    Private Sub OpenAllTreeLevelsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenAllTreeLevelsToolStripMenuItem.Click
+        TreeViewControlers.ExpandAll()
+    End Sub
+
+    Private Sub CloseAllTreeLevelsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CloseAllTreeLevelsToolStripMenuItem.Click
+        TreeViewControlers.CollapseAll()
+    End Sub
+
+    Private Sub EditToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EditToolStripMenuItem.Click, ContextMenuStripTreeView.Opening
+        Dim zoneRead As Boolean = _zoneDataReturnString IsNot Nothing
+        mnuCopyZone.Enabled = zoneRead
+        ctxMenuCopy.Enabled = zoneRead
+        mnuPasteZone.Enabled = zoneRead AndAlso _PasteStatus
+        ctxMenuPaste.Enabled = zoneRead AndAlso _PasteStatus
+        mnuMultiZoneCopy.Enabled = zoneRead AndAlso Not _multiZoneCopyRunning
+        ctxMenuMultiCopy.Enabled = zoneRead AndAlso Not _multiZoneCopyRunning
+    End Sub
+
+    ''' <summary>
+    ''' Remembers the selected zone's settings as its controller holds them now.
+    ''' </summary>
+    Private Sub mnuCopyZone_Click(sender As Object, e As EventArgs) Handles mnuCopyZone.Click, ctxMenuCopy.Click
+        Dim result As OperationResult = _deviceController.GetZoneSettings(_zoneNumber)
+        Dim eqResult As OperationResult = _deviceController.GetZoneEqualizerSettings(_zoneNumber)
+        _PasteStatus = result.Success AndAlso eqResult.Success
+        If Not _PasteStatus Then
+            ToolStripMessage.Text = "Cannot copy zone: " & If(result.ErrorMsg, eqResult.ErrorMsg)
+            Return
+        End If
+        _copyZoneDataReturnString = result.Data
+        _copyZoneEqSettings = eqResult.Payload
+        _copyZoneId = _zoneNumber
+        _copyFromVersion = _deviceController.Version
+        _copyZoneOldVersion = _copyFromVersion <= "6.6.1"
+        _copyZoneFullName = _zoneFullName
+        ToolStripMessage.Text = "Copied " & _copyZoneFullName
+    End Sub
+
+    ''' <summary>
+    ''' Writes the copied zone to a zone of a controller as a restore does; reading the target zone
+    ''' first gives the device's firmware version.
+    ''' </summary>
+    Private Function PasteZone(controller As Controller, zone As Integer) As OperationResult
+        Dim device As DeviceController = NewDevice(controller)
+        Dim result As OperationResult = device.GetZoneSettings(zone)
+        If result.Success Then result = ControllerBackup.RestoreZone(device, zone, _copyZoneDataReturnString, _copyZoneEqSettings, _copyFromVersion)
+        Return result
+    End Function
+
+    Private Sub mnuPasteZone_Click(sender As Object, e As EventArgs) Handles mnuPasteZone.Click, ctxMenuPaste.Click
+        Dim result As OperationResult = PasteZone(_currentController, _zoneNumber)
+        If result.Success Then ReadZone(_zoneNumber)
+        ToolStripMessage.Text = If(result.Success, $"Pasted {_copyZoneFullName} to {_zoneFullName}", "Cannot paste zone: " & result.ErrorMsg)
+    End Sub
+
+    Private Sub mnuMultiZoneCopy_Click(sender As Object, e As EventArgs) Handles mnuMultiZoneCopy.Click, ctxMenuMultiCopy.Click
+        Using selector As New ZoneSelector(_currentController.Id, _zoneNumber)
+            If selector.ShowDialog(Me) <> DialogResult.OK Then Return
+            _pasteZones = selector.SelectedZones
+        End Using
+        mnuCopyZone_Click(sender, e)
+        If Not _PasteStatus Then Return
+        _multiZoneCopyRunning = True
+        ToolStripProgressBar1.Maximum = _pasteZones.Count
+        ToolStripProgressBar1.Value = 0
+        ToolStripProgressBar1.Visible = True
+        BackgroundWorker1.RunWorkerAsync(_controllers.ToList())
+    End Sub
+
+    Private Sub BackgroundWorker1_DoWork(sender As Object, e As ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        Dim controllers As List(Of Controller) = e.Argument
+        Dim failed As New List(Of String)
+        For Each zone As Zone In _pasteZones
+            If Not PasteZone(controllers.First(Function(c) c.Id = zone.ControllerId), zone.ZoneNumber).Success Then
+                failed.Add($"{zone.Section} {zone.Zone}")
+            End If
+            BackgroundWorker1.ReportProgress(0)
+        Next
+        e.Result = failed
+    End Sub
+
+    Private Sub BackgroundWorker1_ProgressChanged(sender As Object, e As ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
+        ToolStripProgressBar1.PerformStep()
+    End Sub
+
+    Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        Dim failed As List(Of String) = e.Result
+        _multiZoneCopyRunning = False
+        ToolStripProgressBar1.Visible = False
+        ToolStripMessage.Text = If(failed.Count = 0, $"Pasted {_copyZoneFullName} to {_pasteZones.Count} zones", "Cannot paste to " & String.Join(", ", failed))
+    End Sub
+
+    Private Sub ShowWaitPopup()
+        _waitDialog = New WaitPopup()
+        _waitDialog.Show(Me)
+        _waitDialog.Refresh()
+    End Sub
+
+    Private Sub mnuBackupCtrl_Click(sender As Object, e As EventArgs) Handles mnuBackupCtrl.Click
+        Using dialog As New SaveFileDialog With {.FileName = _currentController.Section & ".qtb", .Filter = "Controller backup (*.qtb)|*.qtb|All files (*.*)|*.*"}
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+            _backupFilename = dialog.FileName
+        End Using
+        ShowWaitPopup()
+        Dim result As OperationResult = ControllerBackup.Backup(_currentController)
+        If result.Success Then IO.File.WriteAllText(_backupFilename, result.Data)
+        _waitDialog.Close()
+        MessageBox.Show(If(result.Success, "Controller backup saved to " & _backupFilename, result.ErrorMsg), "Backup Controller")
+    End Sub
+
+    Private Sub mnuRestoreCtrl_Click(sender As Object, e As EventArgs) Handles mnuRestoreCtrl.Click
+        Dim data As String
+        Using dialog As New OpenFileDialog With {.Filter = "Controller backup (*.qtb)|*.qtb|All files (*.*)|*.*"}
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+            data = IO.File.ReadAllText(dialog.FileName)
+        End Using
+        ShowWaitPopup()
+        Dim result As OperationResult = ControllerBackup.Restore(_currentController, data)
+        _waitDialog.Close()
+        MessageBox.Show(If(result.Success, "Controller restored", result.ErrorMsg), "Restore Controller")
+    End Sub
+
+    Private Sub AboutToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AboutToolStripMenuItem.Click
+        MessageBox.Show($"{My.Application.Info.ProductName} {My.Application.Info.Version}", "About")
+    End Sub
+
+    ''' <summary>
+    ''' Shows one of the text files shipped beside the program.
+    ''' </summary>
+    Private Sub HelpText_Click(sender As Object, e As EventArgs) Handles EndUserLicenseAgreementToolStripMenuItem.Click, FAQToolStripMenuItem.Click, TechnicalSupportToolStripMenuItem.Click
+        Dim file As String = If(sender Is FAQToolStripMenuItem, "FAQ.txt", If(sender Is EndUserLicenseAgreementToolStripMenuItem, "EULA.txt", "TechnicalSupport.txt"))
+        MessageBox.Show(IO.File.ReadAllText(IO.Path.Combine(Application.StartupPath, file)), CType(sender, ToolStripMenuItem).Text)
+    End Sub
+
+    Private Sub ExitToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExitToolStripMenuItem.Click
+        Close()
+    End Sub
+
 End Class
