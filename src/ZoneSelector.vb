@@ -35,8 +35,8 @@ Public Class ZoneSelector
 
     ' Get list of all zones in db
     For Each controller In (From c In _db.Controllers Order By c.City, c.Building, c.Floor, c.Section)
-      ' Option Compare Text makes this match ignore case; a Qt300 gets 3 zones, any other type 6.
-      Dim totalChimes As Object = IIf(controller.Type = "Qt300", 3, 6)
+      ' A Qt100 has 1 zone, a Qt300 3 and a Qt600 6.
+      Dim totalChimes As Object = Utils.ControllerTypeToCount(controller.Type)
       ' ZoneNumber is zero-based while the label is one-based: i = 1 gives ZoneNumber 0 and "Zone
       ' 1".
       For i = 1 To totalChimes

@@ -1,0 +1,50 @@
+Public Class ControllerSetupTests
+    <Fact>
+    Public Sub SavedRowsAreStoredAndShownWhenTheWindowReopens()
+        StoreControllers()
+        Using form As New ControllerSetupForm
+            form.Show()
+            form.ControllerSetupBindingSource.Add(New Controller With {.City = "Oslo", .Building = "B", .Floor = "3", .Section = "North", .Type = "Qt600",
+                .UserName = "u", .UserPassword = "p", .MACAddress = "m", .IPAddress = "127.0.0.1:1"})
+            form.btnSave.PerformClick()
+        End Using
+        Using form As New ControllerSetupForm
+            form.Show()
+            Dim stored As Controller = Assert.Single(form.ControllerSetupBindingSource.List.Cast(Of Controller))
+            Assert.Equal({"Oslo", "North", "Qt600"}, {stored.City, stored.Section, stored.Type})
+            Assert.NotEqual(0, stored.Id)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExportImportsBackAsTheSameControllers()
+        Dim controllers As New List(Of Controller) From {StartDevice("Qt300", "6.7.0"), StartDevice("Qt100", "6.6.1", "Lyon")}
+        controllers(0).Notes = "line one" & vbCrLf & "line two"
+        Dim settings As New Settings()
+        Dim export As String = ExportManager.ExportData(settings(SettingsKeys.CurrentDbVersion), controllers)
+
+        Assert.StartsWith("2" & vbCrLf, export)
+        Dim imported As List(Of Controller) = ExportManager.ImportData(export)
+        Assert.Equal(2, imported.Count)
+        Assert.Equal(Newtonsoft.Json.JsonConvert.SerializeObject(controllers), Newtonsoft.Json.JsonConvert.SerializeObject(imported))
+    End Sub
+
+    <Fact>
+    Public Sub AnOldCsvFileImportsItsRowsOfSeventeenColumns()
+        Dim csv As String = "Id,City,Building,Floor,Section,Type,User,Password,MAC,IP,I1,I2,I3,I4,I5,I6,Notes" & vbCrLf &
+            "1,""Rome"",Forum,2,South,Qt300,admin,secret,00:aa,10.0.0.5,a.jpg,,,,,,old notes" & vbCrLf &
+            "2,Short,Row" & vbCrLf
+
+        Dim imported As List(Of Controller) = ExportManager.ImportData(csv)
+
+        Dim controller As Controller = Assert.Single(imported)
+        Assert.Equal({"Rome", "South", "Qt300", "10.0.0.5", "a.jpg", "old notes"},
+                     {controller.City, controller.Section, controller.Type, controller.IPAddress, controller.ImageZone1, controller.Notes})
+    End Sub
+
+    <Fact>
+    Public Sub AFileWithNoControllersImportsNone()
+        Assert.Empty(ExportManager.ImportData(""))
+        Assert.Empty(ExportManager.ImportData("2" & vbCrLf & "[]"))
+    End Sub
+End Class
