@@ -15,14 +15,23 @@ Partial Public Class ControllerSetupForm
     ''' </summary>
     Private Sub RefreshGrid()
         ControllerSetupBindingSource.DataSource = New SortableBindingList(Of Controller)(_db.Controllers.ToList())
+        ' Bound again so that the grid builds its columns for the new list, which Mono's grid does
+        ' not do on the binding source's change alone.
+        DataGrid.DataSource = Nothing
+        DataGrid.DataSource = ControllerSetupBindingSource
     End Sub
 
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
         Try
             For Each controller As Controller In ControllerSetupBindingSource.List
-                If controller.Id = 0 Then _db.Controllers.Add(controller)
+                ' A new row left blank is not stored: Mono's grid adds one each time its new row is
+                ' entered, where the grid on Windows drops it.
+                Dim blank As Boolean = String.Concat(controller.City, controller.Building, controller.Floor, controller.Section, controller.Type,
+                                                     controller.UserName, controller.UserPassword, controller.MACAddress, controller.IPAddress) = ""
+                If controller.Id = 0 AndAlso Not blank Then _db.Controllers.Add(controller)
             Next
             _db.SaveChanges()
+            RefreshGrid()
         Catch ex As Entity.Validation.DbEntityValidationException
             MessageBox.Show(String.Join(vbCrLf, ex.EntityValidationErrors.SelectMany(Function(v) v.ValidationErrors).Select(Function(v) v.ErrorMessage)))
         End Try
