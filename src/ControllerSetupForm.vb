@@ -31,7 +31,6 @@ Partial Public Class ControllerSetupForm
                 If controller.Id = 0 AndAlso Not blank Then _db.Controllers.Add(controller)
             Next
             _db.SaveChanges()
-            RefreshGrid()
         Catch ex As Entity.Validation.DbEntityValidationException
             MessageBox.Show(String.Join(vbCrLf, ex.EntityValidationErrors.SelectMany(Function(v) v.ValidationErrors).Select(Function(v) v.ErrorMessage)))
         End Try
