@@ -1,18 +1,20 @@
 Public Class ControllerSetupTests
     <Fact>
     Public Sub SavedRowsAreStoredAndShownWhenTheWindowReopens()
-        StoreControllers()
+        StoreControllers(StartDevice("Qt300", "6.7.0"))
         Using form As New ControllerSetupForm
             form.Show()
-            form.ControllerSetupBindingSource.Add(New Controller With {.City = "Oslo", .Building = "B", .Floor = "3", .Section = "North", .Type = "Qt600",
-                .UserName = "u", .UserPassword = "p", .MACAddress = "m", .IPAddress = "127.0.0.1:1"})
+            CType(form.ControllerSetupBindingSource.DataSource, SortableBindingList(Of Controller)).Add(New Controller With {.City = "Oslo", .Building = "B",
+                .Floor = "3", .Section = "North", .Type = "Qt600", .UserName = "u", .UserPassword = "p", .MACAddress = "m", .IPAddress = "127.0.0.1:1"})
+            CType(form.ControllerSetupBindingSource.List(0), Controller).City = "Bergen"
             form.btnSave.PerformClick()
+        End Using
+        Using db As New DataContext
+            Assert.Equal({"Bergen Qt300", "Oslo Qt600"}, db.Controllers.Select(Function(c) c.City & " " & c.Type).ToArray())
         End Using
         Using form As New ControllerSetupForm
             form.Show()
-            Dim stored As Controller = Assert.Single(form.ControllerSetupBindingSource.List.Cast(Of Controller))
-            Assert.Equal({"Oslo", "North", "Qt600"}, {stored.City, stored.Section, stored.Type})
-            Assert.NotEqual(0, stored.Id)
+            Assert.Equal(2, form.ControllerSetupBindingSource.Count)
         End Using
     End Sub
 
