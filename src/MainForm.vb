@@ -309,6 +309,10 @@ Partial Public Class MainForm
     End Function
 
     Private Sub BtnSaveToControler_Click(sender As Object, e As EventArgs) Handles BtnSaveToControler.Click
+        If Not Integer.TryParse(cbRampInterval.Text, Nothing) Then
+            ToolStripMessage.Text = "Ramp interval must be a number of minutes"
+            Return
+        End If
         Dim items() As String = _zoneDataReturnString.Split("|"c)
         Dim result As OperationResult = _deviceController.SetZoneName(_zoneNumber, txtZoneName.Text)
         If result.Success Then result = SendVolumes(False)
@@ -323,14 +327,19 @@ Partial Public Class MainForm
                 _zoneNumber, _deviceController.Version, ComboBoxAutoRamp.SelectedIndex, CInt(items(39)), CInt(items(17)), CInt(items(18)), CInt(items(19)),
                 items(20), items(21), items(22), items(23), items(24), items(25), CInt(items(26)), CInt(items(27)), CInt(items(28)))
         End If
+        ' The panel's copy of the zone becomes what the controller now holds.
+        If result.Success Then
+            result = _deviceController.GetZoneSettings(_zoneNumber)
+            If result.Success Then _zoneDataReturnString = result.Data
+        End If
         _isMute = False
         btnMute.Text = "Mute"
         ToolStripMessage.Text = If(result.Success, "Saved " & _zoneFullName, "Cannot save zone: " & result.ErrorMsg)
     End Sub
 
     Private Sub btnMute_Click(sender As Object, e As EventArgs) Handles btnMute.Click
-        _isMute = Not _isMute
-        Dim result As OperationResult = SendVolumes(_isMute)
+        Dim result As OperationResult = SendVolumes(Not _isMute)
+        If result.Success Then _isMute = Not _isMute
         btnMute.Text = If(_isMute, "Unmute", "Mute")
         ToolStripMessage.Text = If(result.Success, If(_isMute, "Muted ", "Unmuted ") & _zoneFullName, "Cannot set volumes: " & result.ErrorMsg)
     End Sub

@@ -5,7 +5,8 @@ Public Class ZonePictureForm
     Inherits Form
 
     Public Sub New(image As Image, title As String)
-        Dim picture As New PictureBox With {.Image = image, .SizeMode = PictureBoxSizeMode.AutoSize}
+        ' With no border, libgdiplus under Mono leaves a 24-bit picture drawn unscaled blank.
+        Dim picture As New PictureBox With {.Image = image, .SizeMode = PictureBoxSizeMode.AutoSize, .BorderStyle = BorderStyle.FixedSingle}
         Controls.Add(picture)
         AutoSize = True
         Text = title

@@ -38,6 +38,9 @@ Public Class MainFormTests
 
             Dim fields As String() = ZoneFields(controller, 2)
             Assert.Equal({"77", "33", "435", "2", "1"}, {fields(1), fields(inputAField), fields(7), fields(12), fields(If(firmware = "6.7.0", 16, 6))})
+            form.cbScheduleType.SelectedIndex = 1
+            form.cbScheduleType.SelectedIndex = 0
+            Assert.Equal({7, 15}, {form.spinDayHours.Value, form.spinDayMinutes.Value})
             form.TreeViewControlers.SelectedNode = ZoneNode(form, controller, 1)
             form.TreeViewControlers.SelectedNode = ZoneNode(form, controller, 2)
             Assert.Equal({77, 7, 15}, {form.TrackBarDay.Value, form.spinDayHours.Value, form.spinDayMinutes.Value})
