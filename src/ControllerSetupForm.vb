@@ -5,35 +5,52 @@ Partial Public Class ControllerSetupForm
 
     Private _db As DataContext = DataContextFactory.GetDataContext()
     Private _settings As New Settings()
+    Private Shared ReadOnly ControllerFields As Reflection.PropertyInfo() = GetType(Controller).GetProperties()
 
     Private Sub ControllerSetupForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         RefreshGrid()
     End Sub
 
     ''' <summary>
-    ''' Binds the grid to the stored controllers; the rows the user adds are new Controllers with Id 0.
+    ''' Fills the grid with the stored controllers, one row each with its Controller in the row's Tag.
     ''' </summary>
     Private Sub RefreshGrid()
-        ControllerSetupBindingSource.DataSource = New SortableBindingList(Of Controller)(_db.Controllers.ToList())
-        ' Bound again so that the grid builds its columns for the new list, which Mono's grid does
-        ' not do on the binding source's change alone.
+        ' Rows rather than a bound list: bound, Mono's grid adds two list items each time its new row
+        ' is entered and drops the row being typed once one of its cells is left.
         DataGrid.DataSource = Nothing
-        DataGrid.DataSource = ControllerSetupBindingSource
+        If DataGrid.Columns.Count = 0 Then
+            For Each field In ControllerFields
+                DataGrid.Columns.Add(field.Name, field.Name)
+            Next
+        End If
+        DataGrid.Rows.Clear()
+        For Each controller In _db.Controllers.ToList()
+            DataGrid.Rows(DataGrid.Rows.Add(ControllerFields.Select(Function(field) field.GetValue(controller)).ToArray())).Tag = controller
+        Next
     End Sub
 
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
         Try
-            For Each controller As Controller In ControllerSetupBindingSource.List
-                ' A new row left blank is not stored: Mono's grid adds one each time its new row is
-                ' entered, where the grid on Windows drops it.
-                Dim blank As Boolean = String.Concat(controller.City, controller.Building, controller.Floor, controller.Section, controller.Type,
-                                                     controller.UserName, controller.UserPassword, controller.MACAddress, controller.IPAddress) = ""
-                If controller.Id = 0 AndAlso Not blank Then _db.Controllers.Add(controller)
+            DataGrid.EndEdit()
+            For Each row As DataGridViewRow In DataGrid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow)
+                Dim controller As Controller = If(row.Tag, New Controller)
+                For Each field In ControllerFields.Where(Function(f) f.PropertyType Is GetType(String))
+                    field.SetValue(controller, row.Cells(field.Name).Value?.ToString())
+                Next
+                If row.Tag Is Nothing Then _db.Controllers.Add(controller)
+                row.Tag = controller
             Next
             _db.SaveChanges()
         Catch ex As Entity.Validation.DbEntityValidationException
             MessageBox.Show(String.Join(vbCrLf, ex.EntityValidationErrors.SelectMany(Function(v) v.ValidationErrors).Select(Function(v) v.ErrorMessage)))
         End Try
+    End Sub
+
+    Private Sub ControllerSetupForm_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The context is shared: what this window added and did not store leaves it, unsaved edits are undone.
+        For Each entry In _db.ChangeTracker.Entries().Where(Function(en) en.State <> Entity.EntityState.Unchanged).ToList()
+            If entry.State = Entity.EntityState.Added Then entry.State = Entity.EntityState.Detached Else entry.Reload()
+        Next
     End Sub
 
     Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click

@@ -1,12 +1,21 @@
 Public Class ControllerSetupTests
+    ''' <summary>
+    ''' Fills a row of the grid with the controller's values, as typed by a user.
+    ''' </summary>
+    Private Shared Sub AddRow(form As ControllerSetupForm, controller As Controller)
+        Dim row As DataGridViewRow = form.DataGrid.Rows(form.DataGrid.Rows.Add())
+        For Each field In GetType(Controller).GetProperties().Where(Function(f) f.Name <> "Id")
+            row.Cells(field.Name).Value = field.GetValue(controller)
+        Next
+    End Sub
+
     <Fact>
     Public Sub SavedRowsAreStoredAndShownWhenTheWindowReopens()
         StoreControllers(StartDevice("Qt300", "6.7.0"))
         Using form As New ControllerSetupForm
             form.Show()
-            CType(form.ControllerSetupBindingSource.DataSource, SortableBindingList(Of Controller)).Add(New Controller With {.City = "Oslo", .Building = "B",
-                .Floor = "3", .Section = "North", .Type = "Qt600", .UserName = "u", .UserPassword = "p", .MACAddress = "m", .IPAddress = "127.0.0.1:1"})
-            CType(form.ControllerSetupBindingSource.List(0), Controller).City = "Bergen"
+            AddRow(form, StartDevice("Qt600", "6.7.0", "Oslo"))
+            form.DataGrid.Rows(0).Cells("City").Value = "Bergen"
             form.btnSave.PerformClick()
         End Using
         Using db As New DataContext
@@ -14,7 +23,30 @@ Public Class ControllerSetupTests
         End Using
         Using form As New ControllerSetupForm
             form.Show()
-            Assert.Equal(2, form.ControllerSetupBindingSource.Count)
+            Assert.Equal({"Bergen", "Oslo", Nothing}, form.DataGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("City").Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ARejectedSaveLeavesNothingBehindOnceTheWindowCloses()
+        StoreControllers(StartDevice("Qt300", "6.7.0"))
+        Using AnswerMessageBoxes()
+            Using form As New ControllerSetupForm
+                form.Show()
+                AddRow(form, New Controller With {.City = "Oslo", .Building = "B", .Floor = "1", .Section = "S", .UserName = "u", .UserPassword = "p", .MACAddress = "m"})
+                form.DataGrid.Rows(0).Cells("City").Value = "Bergen"
+                form.btnSave.PerformClick()
+                form.btnClose.PerformClick()
+            End Using
+            Using form As New ControllerSetupForm
+                form.Show()
+                AddRow(form, StartDevice("Qt100", "6.7.0", "Lyon"))
+                form.btnSave.PerformClick()
+                form.btnClose.PerformClick()
+            End Using
+        End Using
+        Using db As New DataContext
+            Assert.Equal({"Paris", "Lyon"}, db.Controllers.Select(Function(c) c.City).ToArray())
         End Using
     End Sub
 

@@ -37,6 +37,15 @@ Friend Module Helpers
         db.SaveChanges()
     End Sub
 
+    ''' <summary>
+    ''' Closes each message box the code under test shows, as a user's OK would, until disposed.
+    ''' </summary>
+    Friend Function AnswerMessageBoxes() As IDisposable
+        Dim timer As New Timer With {.Interval = 200, .Enabled = True}
+        AddHandler timer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList().ForEach(Sub(f) f.Close())
+        Return timer
+    End Function
+
     Friend Function ZoneNode(form As MainForm, controller As Controller, zone As Integer) As TreeNode
         Return form.TreeViewControlers.Nodes(0).Nodes(controller.City).Nodes(controller.Building).Nodes(controller.Floor).Nodes(controller.Section).Nodes(zone)
     End Function
