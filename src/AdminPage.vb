@@ -69,21 +69,23 @@ Class AdminPage
   Friend Function GetUpdateCommands() As List(Of String)
     ' Create command from values dictionary.
     Dim commands As New List(Of String)
+    ' Each value is escaped, so an ampersand, hash or equals sign stays part of its value.
+    Dim encoded As Dictionary(Of String, String) = _values.ToDictionary(Function(p) p.Key, Function(p) Uri.EscapeDataString(p.Value))
 
     ' execute command
-    commands.Add(String.Format("cmd.htm?cmd=setSCs1&name={0}&loc={1}&iCo={2}&iPh={3}", _values("val_unitName"), _values("val_unitLocation"), _values("val_installedCompany"), _values("val_installedPhone")))
-    commands.Add(String.Format("cmd.htm?cmd=setDateParams&tSrvr={0}&curDay={1}&curwDay={2}&curMonth={3}&curYear={4}&curHours={5}&curMinutes={6}", _values("val_ntpServer"), _values("val_curDay"), _values("val_curwDay"), _values("val_curMonth"), _values("val_curYear"), _values("val_curHours"), _values("val_curMinutes")))
-    commands.Add(String.Format("cmd.htm?cmd=setDHCPenable&dhcp={0}", _values("DHCP")))
-    commands.Add(String.Format("cmd.htm?cmd=setNetworking&hNm={0}&uNm={1}&pwd={2}", _values("val_hostName"), _values("val_userName"), _values("val_password")))
-    commands.Add(String.Format("cmd.htm?cmd=setNet2&ns1={0}&ns2={1}", _values("val_primaryDNS"), _values("val_secondaryDNS")))
-    commands.Add(String.Format("cmd.htm?cmd=setNet3&ip={0}&nm={1}&gw={2}", _values("val_ipAddress"), _values("val_netmask"), _values("val_gatewayIp")))
-    commands.Add(String.Format("cmd.htm?cmd=setEmail1&eAdr={0}&eSrvr={1}", _values("val_emailAddress"), _values("val_smtpServer")))
-    commands.Add(String.Format("cmd.htm?cmd=setEmail2&ePort={0}&eUser={1}&ePwd={2}", _values("val_smtpPort"), _values("val_smtpUsername"), _values("val_smtpPassword")))
+    commands.Add(String.Format("cmd.htm?cmd=setSCs1&name={0}&loc={1}&iCo={2}&iPh={3}", encoded("val_unitName"), encoded("val_unitLocation"), encoded("val_installedCompany"), encoded("val_installedPhone")))
+    commands.Add(String.Format("cmd.htm?cmd=setDateParams&tSrvr={0}&curDay={1}&curwDay={2}&curMonth={3}&curYear={4}&curHours={5}&curMinutes={6}", encoded("val_ntpServer"), encoded("val_curDay"), encoded("val_curwDay"), encoded("val_curMonth"), encoded("val_curYear"), encoded("val_curHours"), encoded("val_curMinutes")))
+    commands.Add(String.Format("cmd.htm?cmd=setDHCPenable&dhcp={0}", encoded("DHCP")))
+    commands.Add(String.Format("cmd.htm?cmd=setNetworking&hNm={0}&uNm={1}&pwd={2}", encoded("val_hostName"), encoded("val_userName"), encoded("val_password")))
+    commands.Add(String.Format("cmd.htm?cmd=setNet2&ns1={0}&ns2={1}", encoded("val_primaryDNS"), encoded("val_secondaryDNS")))
+    commands.Add(String.Format("cmd.htm?cmd=setNet3&ip={0}&nm={1}&gw={2}", encoded("val_ipAddress"), encoded("val_netmask"), encoded("val_gatewayIp")))
+    commands.Add(String.Format("cmd.htm?cmd=setEmail1&eAdr={0}&eSrvr={1}", encoded("val_emailAddress"), encoded("val_smtpServer")))
+    commands.Add(String.Format("cmd.htm?cmd=setEmail2&ePort={0}&eUser={1}&ePwd={2}", encoded("val_smtpPort"), encoded("val_smtpUsername"), encoded("val_smtpPassword")))
     Try
       ' Without invertDST the indexer throws and the fallback sends setDST without that parameter.
-      commands.Add(String.Format("cmd.htm?cmd=setDST&timeZone={0}&dstBegin={1}&dstEnd={2}&invertDST={3}", _values("val_timeZone"), _values("val_dstBegin"), _values("val_dstEnd"), _values("invertDST")))
+      commands.Add(String.Format("cmd.htm?cmd=setDST&timeZone={0}&dstBegin={1}&dstEnd={2}&invertDST={3}", encoded("val_timeZone"), encoded("val_dstBegin"), encoded("val_dstEnd"), encoded("invertDST")))
     Catch ex As Exception
-      commands.Add(String.Format("cmd.htm?cmd=setDST&timeZone={0}&dstBegin={1}&dstEnd={2}", _values("val_timeZone"), _values("val_dstBegin"), _values("val_dstEnd")))
+      commands.Add(String.Format("cmd.htm?cmd=setDST&timeZone={0}&dstBegin={1}&dstEnd={2}", encoded("val_timeZone"), encoded("val_dstBegin"), encoded("val_dstEnd")))
     End Try
 
 

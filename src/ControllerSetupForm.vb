@@ -86,13 +86,13 @@ Partial Public Class ControllerSetupForm
         ' Any answer but Yes ends here, before a file is chosen.
         If userConfirmation <> DialogResult.Yes Then Exit Sub
 
+        Dim data As IList(Of Controller) = Nothing
         Try
             Dim ofd = New OpenFileDialog
             ofd.InitialDirectory = _settings(SettingsKeys.ImagesPath)
             ofd.Filter = "QT-CC Export files (*.qtd)|*.qtd|QT-CC version 2 or erlier (*.csv)|*.csv|All files (*.*)|*.*"
             Dim loadResult = ofd.ShowDialog()
             If loadResult <> DialogResult.OK Then Exit Sub
-            Dim data As IList(Of Controller)
             Using inputFileReader = New StreamReader(ofd.FileName)
                 Dim exportString = Await inputFileReader.ReadToEndAsync()
                 data = ExportManager.ImportData(exportString)
@@ -103,20 +103,25 @@ Partial Public Class ControllerSetupForm
                     MessageBox.Show("There is no controller setup to import")
                     Exit Sub
                 End If
-                ' ExecuteSqlCommand runs at once, apart from the change tracker; the imported rows
-                ' are written only by SaveChanges below.
-                _db.Database.ExecuteSqlCommand("DELETE FROM Controllers")
-                For Each item In data
-                    _db.Controllers.Add(item)
-                Next
-                _db.SaveChanges()
+                ' The delete and the imported rows are stored together or not at all: leaving the
+                ' Using without Commit rolls the delete back.
+                Using transaction = _db.Database.BeginTransaction()
+                    _db.Database.ExecuteSqlCommand("DELETE FROM Controllers")
+                    For Each item In data
+                        _db.Controllers.Add(item)
+                    Next
+                    _db.SaveChanges()
+                    transaction.Commit()
+                End Using
                 RefreshGrid()
 
                 Dim numEntries = data.Count
                 MessageBox.Show($"{numEntries.ToString} Controllers settings Imported successfully.")
             End Using
         Catch
-            ' Any failure while reading, parsing or saving shows only this message.
+            ' Any failure while reading, parsing or saving shows only this message; the stored
+            ' controllers stay and the rows of the failed import leave the shared context.
+            data?.ToList().ForEach(Sub(item) _db.Entry(item).State = Entity.EntityState.Detached)
             MessageBox.Show("Unable import data")
 
         End Try

@@ -28,9 +28,9 @@ Class ExportManager
         Dim result As New List(Of Controller)
 
         For index As Integer = 1 To lines.Length - 1
-            ' Every comma splits, quoted or not, so a field containing one shifts later columns.
-            ' Rows with fewer than 17 fields are skipped.
-            Dim values() As String = lines(index).Split(",")
+            ' A comma splits only outside double quotes, so a quoted field may hold one. Rows with
+            ' fewer than 17 fields are skipped.
+            Dim values() As String = Text.RegularExpressions.Regex.Split(lines(index), ",(?=(?:[^""]*""[^""]*"")*[^""]*$)")
 
             If values.Length >= 17 Then
                 Dim data As New Controller With {

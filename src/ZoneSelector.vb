@@ -59,7 +59,7 @@ Public Class ZoneSelector
   End Sub
 
   Private Sub dgvZones_SelectionChanged(sender As Object, e As EventArgs) Handles dgvZones.SelectionChanged
-    Dim hasSelectedRows As Boolean = dgvZones.SelectedRows.Count > 1
+    Dim hasSelectedRows As Boolean = dgvZones.SelectedRows.Count > 0
     btnSelect.Enabled = hasSelectedRows
     btnUnselect.Enabled = hasSelectedRows
   End Sub

@@ -66,14 +66,40 @@ Public Class ControllerSetupTests
     <Fact>
     Public Sub AnOldCsvFileImportsItsRowsOfSeventeenColumns()
         Dim csv As String = "Id,City,Building,Floor,Section,Type,User,Password,MAC,IP,I1,I2,I3,I4,I5,I6,Notes" & vbCrLf &
-            "1,""Rome"",Forum,2,South,Qt300,admin,secret,00:aa,10.0.0.5,a.jpg,,,,,,old notes" & vbCrLf &
+            "1,""Rome"",Forum,2,South,Qt300,admin,secret,00:aa,10.0.0.5,a.jpg,,,,,,""old, notes""" & vbCrLf &
             "2,Short,Row" & vbCrLf
 
         Dim imported As List(Of Controller) = ExportManager.ImportData(csv)
 
         Dim controller As Controller = Assert.Single(imported)
-        Assert.Equal({"Rome", "South", "Qt300", "10.0.0.5", "a.jpg", "old notes"},
+        Assert.Equal({"Rome", "South", "Qt300", "10.0.0.5", "a.jpg", "old, notes"},
                      {controller.City, controller.Section, controller.Type, controller.IPAddress, controller.ImageZone1, controller.Notes})
+    End Sub
+
+    <Fact>
+    Public Sub AnImportThatCannotBeStoredKeepsTheStoredControllers()
+        StoreControllers(StartDevice("Qt300", "6.7.0"))
+        Dim header As String = "Id,City,Building,Floor,Section,Type,User,Password,MAC,IP,I1,I2,I3,I4,I5,I6,Notes" & vbCrLf
+        Dim noAddress As String = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(noAddress, header & "1,Rome,Forum,2,South,Qt300,admin,secret,00:aa,,,,,,,,")
+        Dim complete As String = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(complete, header & "1,Oslo,Port,1,North,Qt100,admin,secret,00:bb,10.0.0.6,,,,,,,")
+        Using form As New ControllerSetupForm
+            form.Show()
+            For Each file In {noAddress, complete}
+                Using AnswerMessageBoxes(file)
+                    form.btnImport.PerformClick()
+                    ' The import goes on after its file is read, through the form's message loop.
+                    Dim until As Date = Now.AddSeconds(2)
+                    While Now < until
+                        Application.DoEvents()
+                    End While
+                End Using
+                Using db As New DataContext
+                    Assert.Equal(If(file = noAddress, "Paris", "Oslo"), db.Controllers.Single().City)
+                End Using
+            Next
+        End Using
     End Sub
 
     <Fact>

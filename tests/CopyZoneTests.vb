@@ -16,6 +16,11 @@ Public Class CopyZoneTests
             Assert.Equal("Zone Selector (2/4)", selector.Text)
             Assert.Equal({"Zone 1", "Zone 3"}, selector.SelectedZones.Select(Function(z) z.Zone))
             Assert.Equal({qt300.Id, qt300.Id}, selector.SelectedZones.Select(Function(z) z.ControllerId))
+
+            selector.dgvZones.ClearSelection()
+            selector.dgvZones.Rows(3).Selected = True
+            selector.btnUnselect.PerformClick()
+            Assert.Equal({"Zone 1"}, selector.SelectedZones.Select(Function(z) z.Zone))
         End Using
     End Sub
 

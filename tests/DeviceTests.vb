@@ -78,7 +78,7 @@ Public Class DeviceTests
     End Sub
 
     Private Const AdminHtml As String =
-        "<input type=""text"" id=""val_unitName"" value=""Unit 7"">" & vbLf &
+        "<input type=""text"" id=""val_unitName"" value=""R&D #7"">" & vbLf &
         "SelectOption(""val_timeZone"", 'GMT');" & vbLf &
         "var dhcp = '0';" & vbLf
 
@@ -93,13 +93,13 @@ Public Class DeviceTests
         Dim withInvert As Dictionary(Of String, String) = New AdminPage().GetValues(AdminHtml & rest & "var invertCC = '1';")
         Dim without As Dictionary(Of String, String) = New AdminPage().GetValues(rest)
 
-        Assert.Equal({"Unit 7", "GMT", "0", "1"}, {withInvert("val_unitName"), withInvert("val_timeZone"), withInvert("DHCP"), withInvert("invertDST")})
+        Assert.Equal({"R&D #7", "GMT", "0", "1"}, {withInvert("val_unitName"), withInvert("val_timeZone"), withInvert("DHCP"), withInvert("invertDST")})
         Assert.Equal("1", without("DHCP"))
         Assert.False(without.ContainsKey("invertDST"))
         Dim page As New AdminPage()
         page.SetValues(withInvert)
         Assert.Contains("cmd.htm?cmd=setDST&timeZone=GMT&dstBegin=v&dstEnd=v&invertDST=1", page.GetUpdateCommands())
-        Assert.Contains("cmd.htm?cmd=setSCs1&name=Unit 7&loc=v&iCo=v&iPh=v", page.GetUpdateCommands())
+        Assert.Contains("cmd.htm?cmd=setSCs1&name=R%26D%20%237&loc=v&iCo=v&iPh=v", page.GetUpdateCommands())
         without("val_unitName") = "u"
         without("val_timeZone") = "z"
         page.SetValues(without)

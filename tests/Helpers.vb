@@ -38,11 +38,20 @@ Friend Module Helpers
     End Sub
 
     ''' <summary>
-    ''' Closes each message box the code under test shows, as a user's OK would, until disposed.
+    ''' Answers each dialog the code under test shows, as a user would, until disposed: Yes to a
+    ''' question, fileName in a file dialog, OK (closing) to a message.
     ''' </summary>
-    Friend Function AnswerMessageBoxes() As IDisposable
+    Friend Function AnswerMessageBoxes(Optional fileName As String = Nothing) As IDisposable
         Dim timer As New Timer With {.Interval = 200, .Enabled = True}
-        AddHandler timer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList().ForEach(Sub(f) f.Close())
+        AddHandler timer.Tick,
+            Sub()
+                For Each dialog In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList()
+                    Dim answer As Button = dialog.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "Yes" OrElse b.Text = "Open")
+                    If answer Is Nothing Then dialog.Close() : Continue For
+                    If answer.Text = "Open" Then dialog.Controls.OfType(Of ComboBox).First(Function(c) c.Text = "").Text = fileName
+                    answer.PerformClick()
+                Next
+            End Sub
         Return timer
     End Function
 
