@@ -38,15 +38,15 @@ Public Class WaterMarkTextBox : Inherits TextBox
 
 #Region " Method "
 
-    Private Sub TextBoxUserName_TextChanged(sender As Object, e As EventArgs) Handles MyBase.TextChanged
+    Private Sub WaterMarkTextBox_TextChanged(sender As Object, e As EventArgs) Handles MyBase.TextChanged
         ' This also shows the hint again if the text is cleared while the box still has focus.
         _label.Visible = Text = ""
     End Sub
-    Private Sub TextBoxUserName_Enter(sender As Object, e As EventArgs) Handles MyBase.Enter
+    Private Sub WaterMarkTextBox_Enter(sender As Object, e As EventArgs) Handles MyBase.Enter
         _label.Visible = False
     End Sub
 
-    Private Sub TextBoxPassword_SizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
+    Private Sub WaterMarkTextBox_SizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
 
         ' The hint covers the whole box, so a click anywhere on an empty box lands on the label
         ' and is passed on by Label_Click.
@@ -58,7 +58,7 @@ Public Class WaterMarkTextBox : Inherits TextBox
         Me.Focus()
     End Sub
 
-    Private Sub TextBoxUserName_Leave(sender As Object, e As EventArgs) Handles MyBase.Leave
+    Private Sub WaterMarkTextBox_Leave(sender As Object, e As EventArgs) Handles MyBase.Leave
         If Text = "" Then
             _label.Visible = True
         End If
