@@ -36,10 +36,10 @@ Public Class ZoneSelector
     ' Get list of all zones in db
     For Each controller In (From c In _db.Controllers Order By c.City, c.Building, c.Floor, c.Section)
       ' A Qt100 has 1 zone, a Qt300 3 and a Qt600 6.
-      Dim totalChimes As Object = Utils.ControllerTypeToCount(controller.Type)
+      Dim zoneCount As Integer = Utils.ControllerTypeToCount(controller.Type)
       ' ZoneNumber is zero-based while the label is one-based: i = 1 gives ZoneNumber 0 and "Zone
       ' 1".
-      For i = 1 To totalChimes
+      For i = 1 To zoneCount
         _zones.Add(New Zone With {
                    .ControllerId = controller.Id,
                    .ZoneNumber = i - 1,
