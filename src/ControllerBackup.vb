@@ -89,7 +89,7 @@ Class ControllerBackup
             Dim zoneData As String = settings.Zones(zone).ZoneData
 
             If zone = 0 Then
-                Dim gresult As OperationResult = devController.GetZoneSettings(zone)
+                devController.GetZoneSettings(zone)
 
                 ' The firmware that produced the backup is read from zone 0 only. It decides how
                 ' every zone's fields are read.
@@ -123,8 +123,8 @@ Class ControllerBackup
 
             ' Commands run in list order. The first failure aborts and leaves the earlier ones
             ' applied. Spaces are sent as %20.
-            Dim cRresult As OperationResult = devController.ExecuteCommand(command.Replace(" ", "%20"))
-            If Not cRresult.Success Then
+            Dim commandResult As OperationResult = devController.ExecuteCommand(command.Replace(" ", "%20"))
+            If Not commandResult.Success Then
                 result.ErrorMsg = "Restore Failed: Administration Settings Page"
                 Return result
             End If
@@ -162,7 +162,7 @@ Class ControllerBackup
                     zone, CInt(items(1)), CInt(items(2)), CInt(items(4)), CInt(items(4)), CInt(items(5)), CInt(items(5)))
             End If
         Else
-            rResult = devController.SetZoneVolumes(zone, CInt(items(1)), CInt(items(2)), CInt(items(4)), CInt(items(5)), CStr(items(6)))
+            rResult = devController.SetZoneVolumes(zone, CInt(items(1)), CInt(items(2)), CInt(items(4)), CInt(items(5)), items(6))
         End If
         If Not rResult.Success Then Return rResult
 
@@ -197,13 +197,13 @@ Class ControllerBackup
             Try
                 rResult = devController.SetZoneAutoRampSettings(
                     zone, devController.Version, CInt(items(16)), CInt(items(39)), CInt(items(17)), CInt(items(18)), CInt(items(19)),
-                    CStr(items(20)), CStr(items(21)), CStr(items(22)), CStr(items(23)), CStr(items(24)), CStr(items(25)),
+                    items(20), items(21), items(22), items(23), items(24), items(25),
                     CInt(items(26)), CInt(items(27)), CInt(items(28)))
             Catch ex As Exception
-                Dim aDefaultOffset As Integer = If(items(20) = defaultScheduleDate, 0, 1)
+                Dim defaultOffset As Integer = If(items(20) = defaultScheduleDate, 0, 1)
                 rResult = devController.SetZoneAutoRampSettings(
-                    zone, devController.Version, CInt(items(16)), aDefaultOffset, CInt(items(17)), CInt(items(18)), CInt(items(19)),
-                    CStr(items(20)), CStr(items(21)), CStr(items(22)), CStr(items(23)), CStr(items(24)), CStr(items(25)),
+                    zone, devController.Version, CInt(items(16)), defaultOffset, CInt(items(17)), CInt(items(18)), CInt(items(19)),
+                    items(20), items(21), items(22), items(23), items(24), items(25),
                     CInt(items(26)), CInt(items(27)), CInt(items(28)))
             End Try
             If Not rResult.Success Then Return rResult
