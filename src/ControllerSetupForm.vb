@@ -74,8 +74,7 @@ Partial Public Class ControllerSetupForm
                 Await outputFileWriter.WriteAsync(exportString)
             End Using
 
-            Dim numEntries = data.Count
-            MessageBox.Show($"{numEntries.ToString} Controllers settings Exported successfully.")
+            MessageBox.Show($"{data.Count} Controllers settings Exported successfully.")
         Catch
             MessageBox.Show("Unable export data")
         End Try
@@ -115,8 +114,7 @@ Partial Public Class ControllerSetupForm
                 End Using
                 RefreshGrid()
 
-                Dim numEntries = data.Count
-                MessageBox.Show($"{numEntries.ToString} Controllers settings Imported successfully.")
+                MessageBox.Show($"{data.Count} Controllers settings Imported successfully.")
             End Using
         Catch
             ' Any failure while reading, parsing or saving shows only this message; the stored
